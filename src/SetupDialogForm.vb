@@ -57,9 +57,10 @@ Public Class SetupDialogForm
     End Sub
 
     Private Sub refreshBtn_Click(sender As Object, e As EventArgs) Handles refreshBtn.Click
-        ' Clearing the list drops the current selection, so the list is opened to prompt a new
-        ' choice.
+        ' Clearing the list and its text drops the current selection, so the list is opened to
+        ' prompt a new choice.
         portsCombo.Items.Clear()
+        portsCombo.Text = ""
         portsCombo.Items.AddRange(IO.Ports.SerialPort.GetPortNames())
         portsCombo.DroppedDown = True
     End Sub

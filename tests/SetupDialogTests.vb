@@ -40,6 +40,12 @@ Public Class SetupDialogTests
         driver.WriteProfile()
     End Sub
 
+    Private Shared Function ProfilePort() As String
+        Using driverProfile As New ASCOM.Utilities.Profile With {.DeviceType = "CoverCalibrator"}
+            Return driverProfile.GetValue(CoverCalibrator.driverID, CoverCalibrator.comPortProfileName)
+        End Using
+    End Function
+
     <Fact>
     Public Sub OpenListsPortsAndChoosesSavedPortElseFirst()
         For Each saved In {ports.Last(), "COM99"}
@@ -51,6 +57,96 @@ Public Class SetupDialogTests
                     Assert.Equal("Disconnected", dialog.statusLabel.Text)
                     dialog.Cancel_Button.PerformClick()
                 End Sub)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub OkSavesChosenPortOrEmptyPort()
+        ShowDialog(New CoverCalibrator(),
+            Sub(dialog As SetupDialogForm)
+                dialog.portsCombo.SelectedItem = ports.Last()
+                dialog.OK_Button.PerformClick()
+                Assert.Equal(DialogResult.OK, dialog.DialogResult)
+            End Sub)
+        Assert.Equal(ports.Last(), ProfilePort())
+        ' after Refresh no port is chosen: OK stores an empty port, and the next dialog chooses the first
+        ShowDialog(New CoverCalibrator(),
+            Sub(dialog As SetupDialogForm)
+                Assert.Equal(ports.Last(), dialog.portsCombo.SelectedItem)
+                dialog.refreshBtn.PerformClick()
+                dialog.portsCombo.DroppedDown = False
+                dialog.OK_Button.PerformClick()
+            End Sub)
+        Assert.Equal("", ProfilePort())
+        ShowDialog(New CoverCalibrator(),
+            Sub(dialog As SetupDialogForm)
+                Assert.Equal(ports.First(), dialog.portsCombo.SelectedItem)
+                dialog.Cancel_Button.PerformClick()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CancelLeavesProfile()
+        SavePort(ports.Last())
+        ShowDialog(New CoverCalibrator(),
+            Sub(dialog As SetupDialogForm)
+                dialog.portsCombo.SelectedIndex = -1
+                dialog.Cancel_Button.PerformClick()
+                Assert.Equal(DialogResult.Cancel, dialog.DialogResult)
+            End Sub)
+        Assert.Equal(ports.Last(), ProfilePort())
+    End Sub
+
+    <Fact>
+    Public Sub RefreshListsPortsAgainWithNoChoice()
+        ShowDialog(New CoverCalibrator(),
+            Sub(dialog As SetupDialogForm)
+                dialog.portsCombo.Items.Add("COM99")
+                dialog.refreshBtn.PerformClick()
+                Assert.Equal(ports, dialog.portsCombo.Items.Cast(Of String)())
+                Assert.Null(dialog.portsCombo.SelectedItem)
+                Assert.True(dialog.portsCombo.DroppedDown)
+                dialog.portsCombo.DroppedDown = False
+                dialog.Cancel_Button.PerformClick()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConnectedOpensSavedPortAndLocksDialog()
+        ' a port that cannot be opened leaves the driver disconnected
+        SavePort("/dev/ttyNone")
+        Dim driver As New CoverCalibrator()
+        Assert.ThrowsAny(Of Exception)(Sub() driver.Connected = True)
+        Assert.False(driver.Connected)
+
+        SavePort("/dev/ttyS0")
+        driver = New CoverCalibrator()
+        driver.Connected = True
+        Dim port = CType(GetType(CoverCalibrator).GetField("serialPort", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(driver), IO.Ports.SerialPort)
+        Assert.True(port.IsOpen)
+        ShowDialog(driver,
+            Sub(dialog As SetupDialogForm)
+                Assert.Equal("Connected", dialog.statusLabel.Text)
+                Assert.False(dialog.portsCombo.Enabled)
+                Assert.False(dialog.refreshBtn.Enabled)
+                dialog.Cancel_Button.PerformClick()
+            End Sub)
+        driver.Connected = False
+        Assert.False(port.IsOpen)
+    End Sub
+
+    <Fact>
+    Public Sub PictureClickShowsErrorBox()
+        ' The click is posted, since Mono fires no tick while a tick's own modal box is open
+        For Each picture In {"PictureBox1", "PictureBox4"}
+            ShowDialog(New CoverCalibrator(),
+                Sub(dialog) dialog.BeginInvoke(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dialog.Controls(picture), {EventArgs.Empty})),
+                Sub(box)
+                    Assert.Equal("Auto Flat", box.Text)
+                    Assert.StartsWith("Error! ", CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                    box.Close()
+                End Sub,
+                Sub(dialog As SetupDialogForm) dialog.Cancel_Button.PerformClick())
         Next
     End Sub
 End Class
