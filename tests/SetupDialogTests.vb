@@ -40,10 +40,10 @@ Public Class SetupDialogTests
         driver.WriteProfile()
     End Sub
 
+    ' The port that a new driver reads back from the profile
     Private Shared Function ProfilePort() As String
-        Using driverProfile As New ASCOM.Utilities.Profile With {.DeviceType = "CoverCalibrator"}
-            Return driverProfile.GetValue(CoverCalibrator.driverID, CoverCalibrator.comPortProfileName)
-        End Using
+        Dim driver As New CoverCalibrator()
+        Return CoverCalibrator.comPort
     End Function
 
     <Fact>
