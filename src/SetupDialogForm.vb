@@ -21,7 +21,7 @@ Public Class SetupDialogForm
         portsCombo.Items.AddRange(IO.Ports.SerialPort.GetPortNames())
         ' The saved port is chosen only if it is still listed. Otherwise the first port is chosen,
         ' and with no ports nothing is selected.
-        If CoverCalibrator.comPort <> "" And portsCombo.Items.Contains(CoverCalibrator.comPort) Then
+        If CoverCalibrator.comPort <> "" AndAlso portsCombo.Items.Contains(CoverCalibrator.comPort) Then
             ' select the saved value
             portsCombo.SelectedItem = CoverCalibrator.comPort
 

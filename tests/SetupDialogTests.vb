@@ -69,20 +69,21 @@ Public Class SetupDialogTests
                 Assert.Equal(DialogResult.OK, dialog.DialogResult)
             End Sub)
         Assert.Equal(ports.Last(), ProfilePort())
-        ' after Refresh no port is chosen: OK stores an empty port, and the next dialog chooses the first
-        ShowDialog(New CoverCalibrator(),
+        ' after Refresh no port is chosen: OK stores an empty port, and the driver's next dialog chooses the first
+        Dim driver As New CoverCalibrator()
+        ShowDialog(driver,
             Sub(dialog As SetupDialogForm)
                 Assert.Equal(ports.Last(), dialog.portsCombo.SelectedItem)
                 dialog.refreshBtn.PerformClick()
                 dialog.portsCombo.DroppedDown = False
                 dialog.OK_Button.PerformClick()
             End Sub)
-        Assert.Equal("", ProfilePort())
-        ShowDialog(New CoverCalibrator(),
+        ShowDialog(driver,
             Sub(dialog As SetupDialogForm)
                 Assert.Equal(ports.First(), dialog.portsCombo.SelectedItem)
                 dialog.Cancel_Button.PerformClick()
             End Sub)
+        Assert.Equal("", ProfilePort())
     End Sub
 
     <Fact>
