@@ -73,7 +73,7 @@ Public Class SetupDialogForm
         End Try
     End Sub
 
-    Private Sub linkLabel_Click(sender As Object, e As EventArgs) Handles PictureBox4.Click, PictureBox4.DoubleClick
+    Private Sub ShowAuthorWebPage(sender As Object, e As EventArgs) Handles PictureBox4.Click, PictureBox4.DoubleClick
         Try
             Process.Start("https://author.example/")
         Catch ex As Exception
