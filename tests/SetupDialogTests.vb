@@ -1,5 +1,5 @@
 ''' <summary>
-''' The jobs of the driver and its setup dialog, shown as the host shows it. Each test keeps the
+''' What the driver and its setup dialog do, shown as the host shows it. Each test keeps the
 ''' profile in an application-data folder of its own.
 ''' </summary>
 Public Class SetupDialogTests
